@@ -58,7 +58,7 @@ Public Class Inventaari
 
     Private Sub TextBox1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyUp
         If e.KeyCode = Keys.Enter Then
-            If TextBox1.TextLength > 0 Then
+            If Trim(TextBox1.Text).Length > 0 Then
                 TextBox1.Text = TextBox1.Text.Trim
                 tallenna()
             End If

@@ -74,9 +74,12 @@ Public Class InventaariTests
     End Sub
 
     <Fact>
-    Public Sub Enter_StoresTrimmedCodeCutTo13_OtherKeysStoreNothing()
+    Public Sub Enter_StoresTrimmedCodeCutTo13_BlankOrOtherKeysStoreNothing()
         Dim f = Avaa()
         Dim nosta = GetType(Control).GetMethod("OnKeyUp", BindingFlags.NonPublic Or BindingFlags.Instance)
+        f.TextBox1.Text = "   "
+        nosta.Invoke(f.TextBox1, {New KeyEventArgs(Keys.Enter)})
+        Assert.False(File.Exists(Tiedosto))
         f.TextBox1.Text = "  12345678901234567890 "
         nosta.Invoke(f.TextBox1, {New KeyEventArgs(Keys.A)})
         Assert.False(File.Exists(Tiedosto))
