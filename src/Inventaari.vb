@@ -16,11 +16,11 @@ Public Class Inventaari
         TextBox1.Focus()
     End Sub
 
-    Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
+    Private Sub Inventaari_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.GotFocus
         TextBox1.Focus()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Inventaari_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         haerivit()
     End Sub
 
