@@ -39,7 +39,6 @@ Public Class Inventaari
         ' Append mode creates the file when it is missing and adds each new line after the
         ' existing ones.
         Dim fs As FileStream = New FileStream("\My Documents\birch.dat", FileMode.Append, FileAccess.Write)
-        Dim tietoinen As String
         Dim sw As StreamWriter = New StreamWriter(fs)
         ' Every stored line is exactly 13 characters: the trimmed input is padded with spaces,
         ' then cut. "123" becomes "123" plus 10 spaces, and a 25-character entry keeps only its
