@@ -66,11 +66,11 @@ Public Class Inventaari
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Const txtMessage1 As String = "Kaikki tallennetut rivit poistetaan."
-        Dim infolevel As Integer
+        Dim vastaus As DialogResult
         Dim fi As New System.IO.FileInfo("\My Documents\birch.dat")
-        infolevel = MessageBox.Show(txtMessage1, "Inventaari", MessageBoxButtons.OKCancel, MessageBoxIcon.None, MessageBoxDefaultButton.Button1)
-        ' OK returns DialogResult.OK, whose value is 1. Cancel leaves the file untouched.
-        If infolevel = 1 Then ' poiston vahvistus
+        vastaus = MessageBox.Show(txtMessage1, "Inventaari", MessageBoxButtons.OKCancel, MessageBoxIcon.None, MessageBoxDefaultButton.Button1)
+        ' Cancel leaves the file untouched.
+        If vastaus = DialogResult.OK Then ' poiston vahvistus
             Try
                 ' Delete the file if it exists.
                 fi.Delete()
